@@ -110,9 +110,9 @@ Partial Module CodeAlg 'разделяемый модуль программис
     Sub Окно10Кнопка10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If RunProj.isINITIALIZATED Then Exit Sub
         Dim w As New PropertysSobyt(Окно10Кнопка10.MyObj, e, Nothing, "Клик")
-        ' The four field values are joined into the query as typed, in the order from, mailto,
+        ' The four field values are URL-encoded and joined into the query in the order from, mailto,
         ' subject, message; Urltogo must be set before Executequery below uses it.
-        RunProj.GetObjFromUniqName("Окно2.Интернет1").Props.Urltogo = "http://mailer.example/other/php/mail.php?from=" & RunProj.GetObjFromUniqName("Окно1.Текст1").Props.Text & "&mailto=" & RunProj.GetObjFromUniqName("Окно1.Текст2").Props.Text & "&subject=" & RunProj.GetObjFromUniqName("Окно1.Текст3").Props.Text & "&message=" & RunProj.GetObjFromUniqName("Окно1.Текстовый документ1").Props.Text
+        RunProj.GetObjFromUniqName("Окно2.Интернет1").Props.Urltogo = "http://mailer.example/other/php/mail.php?from=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст1").Props.Text) & "&mailto=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст2").Props.Text) & "&subject=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст3").Props.Text) & "&message=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текстовый документ1").Props.Text)
         RunProj.GetObjFromUniqName("Окно2.Интернет1").props.Executequery()
         w.Zavershit()
     End Sub

@@ -48,7 +48,7 @@ Public Class JobTests
     <Fact> Sub SendDeliversMailToOutbox()
         IO.File.Delete(Environ("OUTBOX"))
         CreateWindows()
-        Dim values = {"я@from.ru", "ты@to.ru", "Тема письма", "Привет, мир"}, names = {"Текст1", "Текст2", "Текст3", "Текстовый документ1"}
+        Dim values = {"я@from.ru", "ты@to.ru", "Чай & кофе", "Привет, мир #1"}, names = {"Текст1", "Текст2", "Текст3", "Текстовый документ1"}
         For i = 0 To 3
             RunProj.GetObjFromUniqName("Окно1." & names(i)).Text = values(i)
         Next
