@@ -113,7 +113,7 @@ Partial Module CodeAlg 'разделяемый модуль программис
         ' The four field values are URL-encoded and joined into the query in the order from, mailto,
         ' subject, message; Urltogo must be set before Executequery below uses it.
         RunProj.GetObjFromUniqName("Окно2.Интернет1").Props.Urltogo = "http://mailer.example/other/php/mail.php?from=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст1").Props.Text) & "&mailto=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст2").Props.Text) & "&subject=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текст3").Props.Text) & "&message=" & Uri.EscapeDataString(RunProj.GetObjFromUniqName("Окно1.Текстовый документ1").Props.Text)
-        RunProj.GetObjFromUniqName("Окно2.Интернет1").props.Executequery()
+        RunProj.GetObjFromUniqName("Окно2.Интернет1").Props.Executequery()
         w.Zavershit()
     End Sub
 
@@ -149,7 +149,7 @@ Public Structure MySplitStruct
     ''' </summary>
     Public Sub New(ByVal texts As String)
         ReDim splity(0)
-        splity(0) = CStr(0)
+        splity(0) = "0"
         ReDim texty(0)
         texty(0) = texts
         ReDim indexy(0)
